@@ -222,6 +222,7 @@ Public Class Form1
         If clickY < 0.10 Then ' Zone zéro
             ' The zero cell spans the top 10 percent of the height across the whole active width.
             ' It returns before column and row are computed.
+            lastNumSorti = 0
             TraiterTirage(0)
             Exit Sub
         End If
