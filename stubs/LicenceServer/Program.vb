@@ -1,10 +1,5 @@
 ' A stand-in for the licence server, which can't be had here. It listens on this machine, prints the
 ' form each request posts, and always refuses: it issues no licence and accepts none.
-Imports System.IO
-Imports System.Net
-Imports System.Text
-Imports System.Web
-Imports Newtonsoft.Json.Linq
 
 Module Program
     Sub Main()

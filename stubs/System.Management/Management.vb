@@ -1,8 +1,5 @@
 ' A stand-in for WMI (System.Management), which Mono does not implement: it answers the queries that
 ' ModuleLicence.GetHardwareID makes from this machine's /sys files, and nothing more.
-Imports System.Collections.Generic
-Imports System.IO
-Imports System.Linq
 
 Namespace System.Management
 ''' <summary>

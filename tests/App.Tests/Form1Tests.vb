@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Threading
-Imports TextResources
-
 ''' <summary>
 ''' The main window's jobs, through the program's own default Form1, driven as a player would.
 ''' </summary>
@@ -109,7 +105,7 @@ Public Class Form1Tests
         Dim file = Path.GetTempFileName()
         IO.File.WriteAllText(file, "7" & vbLf & "12, x; 0")
         f.nrcTempo.Value = 800
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim clock = Diagnostics.Stopwatch.StartNew()
         Try
             Assert.Equal({String.Format(StringTable.GetString285(), 3)}, Ui.MessagesOf(Sub() Ui.Raise(f.btnChargerFichier, "OnClick", EventArgs.Empty), fileName:=file))

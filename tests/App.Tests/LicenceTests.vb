@@ -1,7 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports TextResources
-
 ''' <summary>
 ''' The licence stand-in server, started for the tests that post to it; it prints each form it reads.
 ''' </summary>

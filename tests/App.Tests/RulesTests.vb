@@ -1,6 +1,3 @@
-Imports App.Versioning
-Imports TextResources
-
 ''' <summary>The stake progressions, one chance at a time.</summary>
 Public Class GestionnaireMontanteTests
     Private ReadOnly g As New GestionnaireMontante()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class StartTests
     <Fact>
     Public Sub TheStartOpensTheDefaultForm1WhereASpinReachesAlertsAndBanner()
