@@ -66,8 +66,8 @@ Public Class GestionnaireMontante
 
         Select Case TypeActuel
             Case TypeMontante.Martingale
-                ' A missing or empty SequencePerso falls back to 1,2,4,8,16,32,64, here only to
-                ' find the wrap point.
+                ' A missing or empty SequencePerso falls back to 1,2,4,8,16,32,64, here to find
+                ' the wrap point, as in ObtenirMisePourChance for the stake.
                 Dim seq As List(Of Decimal) = If(SequencePerso Is Nothing OrElse SequencePerso.Count <= 0, New List(Of Decimal)({1, 2, 4, 8, 16, 32, 64}), SequencePerso)
                 ' Stratégie Perso ou Standard
                 If gagne Then
@@ -166,10 +166,10 @@ Public Class GestionnaireMontante
         Select Case TypeActuel
             Case TypeMontante.Martingale
                 ' 0,1,2,3... Si index >= taille, on prend le max possible
-                If SequencePerso.Count = 0 Then Return 1
+                Dim seq As List(Of Decimal) = If(SequencePerso Is Nothing OrElse SequencePerso.Count <= 0, New List(Of Decimal)({1, 2, 4, 8, 16, 32, 64}), SequencePerso)
                 ' The level is clamped to the last entry, so with 1,2,4 a level of 5 still stakes
-                ' 4. An empty sequence stakes 1.
-                Return SequencePerso(Math.Max(0, Math.Min(level, SequencePerso.Count - 1)))
+                ' 4. An empty sequence doubles along 1,2,4,8,16,32,64, the steps the level wraps on.
+                Return seq(Math.Max(0, Math.Min(level, seq.Count - 1)))
 
             Case TypeMontante.Personnalisee
                 If SequencePerso.Count = 0 Then Return 1

@@ -12,7 +12,7 @@ Public Class GestionnaireMontanteTests
     <Fact>
     Public Sub MartingaleAndCustomClimbOnLossesResetOnAWinAndWrapAfterTheLastStep()
         g.TypeActuel = TypeMontante.Martingale
-        Assert.Equal(1D, After("red", False, False)) ' no sequence stakes 1
+        Assert.Equal(4D, After("red", False, False)) ' no sequence doubles
         g.SequencePerso = New List(Of Decimal) From {1, 2, 4}
         Assert.Equal(1D, After("red", True))
         Assert.Equal(4D, After("red", False, False))
