@@ -226,7 +226,7 @@ Public Class GestionnaireMontante
                         baseSeq.Add(ObtenirFibonacciValue(i))
                     Next
                 ElseIf TypeActuel = TypeMontante.Martingale Then
-                    baseSeq = New List(Of Decimal)({1, 2, 4, 8, 16, 32, 64})
+                    baseSeq = If(SequencePerso IsNot Nothing AndAlso SequencePerso.Count > 0, SequencePerso, New List(Of Decimal)({1, 2, 4, 8, 16, 32, 64}))
                 Else
                     baseSeq = If(SequencePerso IsNot Nothing AndAlso SequencePerso.Count > 0, SequencePerso, New List(Of Decimal)({1, 3, 5, 7, 11}))
                 End If
@@ -246,7 +246,7 @@ Public Class GestionnaireMontante
 
             Case TypeMontante.Labouchere
                 ' Affichage visuel de la liste actuelle de la chance
-                Dim liste As List(Of Decimal) = ObtenirPays(cle)
+                Dim liste As List(Of Decimal) = ObtenirPays(cle.ToLower())
                 Return TextResources.StringTable.GetString121() & cle.ToUpper() & TextResources.StringTable.GetString122() & String.Join(TextResources.StringTable.GetString123(), liste) & TextResources.StringTable.GetString124() & CStr(ObtenirMisePourChance(cle))
 
             Case Else

@@ -72,7 +72,7 @@ Public Class Form1Tests
 
         Dim dAlembert = StringTable.GetString114() & "RED" & StringTable.GetString115() & "1" & StringTable.GetString116() & "1" & StringTable.GetString117()
         Dim shown As New Dictionary(Of TypeMontante, String) From {
-            {TypeMontante.Martingale, "[1] - 2 - 4 - 8 - 16 - 32 - 64"},
+            {TypeMontante.Martingale, "[2] - 4 - 6.5"},
             {TypeMontante.DAlembert, StringTable.GetString113() & dAlembert},
             {TypeMontante.ContreDAlembert, StringTable.GetString112() & dAlembert},
             {TypeMontante.Fibonacci, "[1] - 2 - 3 - 5 - 8 - 13"},
