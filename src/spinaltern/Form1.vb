@@ -453,13 +453,13 @@ Public Class Form1
                     ' Lecture du fichier : supporte le format "1,15,30\n0,5,22" ou tout sur une ligne
                     Dim tousLesNumeros As String = System.IO.File.ReadAllText(openFileDialog.FileName)
                     ' Numbers may be separated by line breaks, commas, semicolons or spaces. Items
-                    ' that are not integers are skipped and not counted.
+                    ' that are not integers from 0 to 36 are skipped and not counted.
                     Dim numeros() As String = tousLesNumeros.Split(New Char() {vbCr, vbLf, ","c, ";"c, " "c}, StringSplitOptions.RemoveEmptyEntries)
 
                     Dim nbTirages As Integer = 0
                     For Each numStr In numeros
                         Dim num As Integer
-                        If Integer.TryParse(numStr.Trim(), num) Then
+                        If Integer.TryParse(numStr.Trim(), num) AndAlso num >= 0 AndAlso num <= 36 Then
                             ' 1. Affichage visuel unique
                             lblAffHisto.Text = num.ToString()
                             lblAffHisto.Visible = True
