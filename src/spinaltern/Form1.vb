@@ -15,7 +15,7 @@ Public Class Form1
     Public Shared joueParites As Boolean = False
     Public Shared joueRange As Boolean = False
     Public SeuilCouleurs As Integer = 3
-    Public Seuilparites As Integer = 5
+    Public SeuilParites As Integer = 5
     Public SeuilRange As Integer = 4
     Public modeSeriesActif As Boolean = True
     Public modeAlternanceActif As Boolean = False
@@ -104,8 +104,8 @@ Public Class Form1
         ' same threshold.
         trkCouleurs.Value = SeuilCouleurs
         lblCouleurs.Text = StringTable.GetString68() & SeuilCouleurs
-        trkParites.Value = Seuilparites
-        lblParites.Text = StringTable.GetString69() & Seuilparites 'SeuilParites
+        trkParites.Value = SeuilParites
+        lblParites.Text = StringTable.GetString69() & SeuilParites
         trkManquePasse.Value = SeuilRange
         lblRange.Text = StringTable.GetString70() & SeuilRange
         '--- CETTE PROCEDURE DOIT ÊTRE EN DERNIER CADRE
@@ -139,7 +139,7 @@ Public Class Form1
                 Case StringTable.GetString72(), StringTable.GetString73()
                     Dim seuilR As Integer = SeuilRange
                 Case StringTable.GetString74(), StringTable.GetString75()
-                    Dim seuilP As Integer = Seuilparites
+                    Dim seuilP As Integer = SeuilParites
             End Select
 
             CalculerAlternancesEtSeries(sorti, chance)
@@ -365,7 +365,7 @@ Public Class Form1
 
     Private Sub trkParites_Scroll(sender As Object, e As EventArgs) Handles trkParites.Scroll
         lblParites.Text = StringTable.GetString69() & trkParites.Value
-        Seuilparites = trkParites.Value
+        SeuilParites = trkParites.Value
     End Sub
 
     Private Sub cbxChoixMontante_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxChoixMontante.SelectedIndexChanged

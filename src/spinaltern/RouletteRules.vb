@@ -31,7 +31,7 @@ Public Class RouletteRules
             {StringTable.GetString197(), 36}, {StringTable.GetString198(), 36}
         }
 
-    Public Shared ReadOnly PIeces As New Dictionary(Of String, Integer) From {
+    Public Shared ReadOnly Pieces As New Dictionary(Of String, Integer) From {
             {StringTable.GetString63(), 1}, {StringTable.GetString71(), 1}, {StringTable.GetString75(), 1}, {StringTable.GetString74(), 1},
             {StringTable.GetString72(), 1}, {StringTable.GetString73(), 1}, {StringTable.GetString185(), 1}, {StringTable.GetString186(), 1},
             {StringTable.GetString187(), 1}, {StringTable.GetString188(), 1}, {StringTable.GetString189(), 1}, {StringTable.GetString190(), 1}, {StringTable.GetString191(), 1},
@@ -281,7 +281,7 @@ Public Class RouletteRules
                         seuil = Form1.SeuilCouleurs - 1
                     End If
                     If cle = StringTable.GetString75() OrElse cle = StringTable.GetString74() Then
-                        seuil = Form1.Seuilparites - 1
+                        seuil = Form1.SeuilParites - 1
                     End If
                     If cle = StringTable.GetString72() OrElse cle = StringTable.GetString73() Then
                         seuil = Form1.SeuilRange - 1

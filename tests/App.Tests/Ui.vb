@@ -21,7 +21,7 @@ Friend Module Ui
         f.chkParites.Checked = True
         f.chkRange.Checked = True
         f.SeuilCouleurs = 3
-        f.Seuilparites = 5
+        f.SeuilParites = 5
         f.SeuilRange = 4
         RouletteRules.ActuelsEcartsSeries.Clear()
         RouletteRules.ActuelsEcartsAlternance.Clear()
