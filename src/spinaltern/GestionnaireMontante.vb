@@ -15,7 +15,7 @@ Public Class GestionnaireMontante
     Private ReadOnly LevelMap As New Dictionary(Of String, Integer)
 
     ' Pour Labouchere, chaque chance a sa propre liste (clé = nom minuscule, valeur = liste des unités)
-    Private ReadOnly LaboucherePays As New Dictionary(Of String, List(Of Decimal))
+    Private ReadOnly ListesLabouchere As New Dictionary(Of String, List(Of Decimal))
 
     Public Sub New()
         ' Initialisation si besoin
@@ -27,7 +27,7 @@ Public Class GestionnaireMontante
     Private Sub ReinitialiserListeLabouchere(cle As String)
         ' This replaces any existing list for the key with a fresh 1,2,3,4, whose first stake is
         ' 1+4 = 5.
-        LaboucherePays(cle) = New List(Of Decimal)({1, 2, 3, 4})
+        ListesLabouchere(cle) = New List(Of Decimal)({1, 2, 3, 4})
     End Sub
 
     ''' <summary>
@@ -117,28 +117,28 @@ Public Class GestionnaireMontante
             Case TypeMontante.Labouchere
                 ' Logique Labouchere dediee
                 ' Gestion de la liste de CETTE chance uniquement
-                Dim pays As List(Of Decimal) = ObtenirPays(cleMin)
+                Dim liste As List(Of Decimal) = ObtenirListeLabouchere(cleMin)
 
                 If gagne Then
                     ' Victoire = on enlève les deux extrémités
-                    If pays.Count >= 2 Then
+                    If liste.Count >= 2 Then
                         ' A win removes both ends, so 1,2,3,4,5 becomes 2,3,4. A one-element list
                         ' is cleared instead, and an empty list is refilled with 1,2,3,4 below, so
                         ' a win never leaves the list empty.
-                        pays.RemoveAt(0)
-                        pays.RemoveAt(pays.Count - 1)
-                    ElseIf pays.Count = 1 Then
-                        pays.Clear()
+                        liste.RemoveAt(0)
+                        liste.RemoveAt(liste.Count - 1)
+                    ElseIf liste.Count = 1 Then
+                        liste.Clear()
                     End If
 
                     ' Si liste vide, on reset à l'initial
-                    If pays.Count = 0 Then
+                    If liste.Count = 0 Then
                         ReinitialiserListeLabouchere(cleMin)
                     End If
                 Else
                     ' Défaite = on rajoute la mise perdue à la fin (Somme des extrêmes)
                     Dim misePerdue As Decimal = ObtenirMisePourChance(cleMin)
-                    pays.Add(misePerdue)
+                    liste.Add(misePerdue)
                 End If
         End Select
 
@@ -150,11 +150,11 @@ Public Class GestionnaireMontante
     ''' <summary>
     ''' Récupère ou crée la liste Labouchere spécifique à une chance
     ''' </summary>
-    Private Function ObtenirPays(cle As String) As List(Of Decimal)
-        If Not LaboucherePays.ContainsKey(cle) Then
-            LaboucherePays(cle) = New List(Of Decimal)({1, 2, 3, 4})
+    Private Function ObtenirListeLabouchere(cle As String) As List(Of Decimal)
+        If Not ListesLabouchere.ContainsKey(cle) Then
+            ListesLabouchere(cle) = New List(Of Decimal)({1, 2, 3, 4})
         End If
-        Return LaboucherePays(cle)
+        Return ListesLabouchere(cle)
     End Function
 
     ''' <summary>
@@ -181,15 +181,14 @@ Public Class GestionnaireMontante
                 Return 1 + level
 
             Case TypeMontante.ContreDAlembert
-                Dim ret As Decimal = 1
-                Return Math.Max(ret, 1 + level)
+                Return Math.Max(1D, 1 + level)
 
             Case TypeMontante.Fibonacci
                 Return ObtenirFibonacciValue(level)
 
             Case TypeMontante.Labouchere
                 ' Mise = somme des extrêmes (première + dernière)
-                Dim liste As List(Of Decimal) = ObtenirPays(cleMin)
+                Dim liste As List(Of Decimal) = ObtenirListeLabouchere(cleMin)
                 If liste.Count = 0 Then Return 1
                 If liste.Count = 1 Then Return liste(0)
                 ' The stake is first plus last, so 1,2,3,4 stakes 5. A single remaining value is
@@ -246,7 +245,7 @@ Public Class GestionnaireMontante
 
             Case TypeMontante.Labouchere
                 ' Affichage visuel de la liste actuelle de la chance
-                Dim liste As List(Of Decimal) = ObtenirPays(cle.ToLower())
+                Dim liste As List(Of Decimal) = ObtenirListeLabouchere(cle.ToLower())
                 Return TextResources.StringTable.GetString121() & cle.ToUpper() & TextResources.StringTable.GetString122() & String.Join(TextResources.StringTable.GetString123(), liste) & TextResources.StringTable.GetString124() & CStr(ObtenirMisePourChance(cle))
 
             Case Else
@@ -311,9 +310,9 @@ Public Class GestionnaireMontante
                 LevelMap(k) = 0
             Next
         Else
-            ' Without force, only Martingale, or a type equal to 0, resets a single chance. Other
-            ' types keep their level.
-            If TypeActuel = TypeMontante.Martingale OrElse TypeActuel = 0 Then
+            ' Without force, only Martingale or Personnalisee resets a single chance. Other types
+            ' keep their level.
+            If TypeActuel = TypeMontante.Martingale OrElse TypeActuel = TypeMontante.Personnalisee Then
                 If LevelMap.ContainsKey(cleMin) Then LevelMap(cleMin) = 0
             End If
         End If
@@ -322,11 +321,11 @@ Public Class GestionnaireMontante
             ' A forced reset refills every existing Labouchere list with 1,2,3,4. Otherwise an
             ' existing list is kept, and a missing one is created.
             If force Then
-                Dim keys = New List(Of String)(LaboucherePays.Keys)
+                Dim keys = New List(Of String)(ListesLabouchere.Keys)
                 For Each k In keys
-                    LaboucherePays(k) = New List(Of Decimal)({1, 2, 3, 4})
+                    ListesLabouchere(k) = New List(Of Decimal)({1, 2, 3, 4})
                 Next
-            ElseIf Not LaboucherePays.ContainsKey(cleMin) Then
+            ElseIf Not ListesLabouchere.ContainsKey(cleMin) Then
                 ' S'il n'a pas encore été initialisé, on l'initialise, sinon on le conserve
                 ReinitialiserListeLabouchere(cleMin)
             End If
