@@ -133,15 +133,6 @@ Public Class Form1
 
         EnregistrerNouveauTirageDansHistorique(sorti)
         For Each chance In ChancesAutorisees
-            Select Case chance
-                Case StringTable.GetString63(), StringTable.GetString71()
-                    Dim seuilC As Integer = SeuilCouleurs
-                Case StringTable.GetString72(), StringTable.GetString73()
-                    Dim seuilR As Integer = SeuilRange
-                Case StringTable.GetString74(), StringTable.GetString75()
-                    Dim seuilP As Integer = SeuilParites
-            End Select
-
             CalculerAlternancesEtSeries(sorti, chance)
         Next
 
@@ -247,19 +238,19 @@ Public Class Form1
         Dim zoneHauteurChance As Double = 0.07333333333333333
 
         ' Trouver l'indice du chiffre cliqué (0-11)
-        Dim colIndex As Integer = CInt(Math.Floor(digitOffsetY / zoneHauteurChance))
+        Dim rowIndex As Integer = CInt(Math.Floor(digitOffsetY / zoneHauteurChance))
 
         ' Assurer que l'index reste dans la plage (0 à 11)
-        If colIndex > 11 Then colIndex = 11
+        If rowIndex > 11 Then rowIndex = 11
         ' The twelve rows share the band from 0.10 to 0.98 (0.88 / 12 = 0.0733 each). A click
         ' between 0.98 and 0.99 gives index 12, which the clamp above folds into the last row.
-        If colIndex < 0 Then colIndex = 0
+        If rowIndex < 0 Then rowIndex = 0
 
 
         ' The row and column give the table number. A click at x 0.5, y 0.30 gives posColonne 0.5,
         ' so column 2, and row floor(0.20 / 0.0733) = 2, so 2 * 3 + 2 = 8. Rows 0 to 11 and
         ' columns 1 to 3 keep the result between 1 and 36.
-        Dim tirage As Integer = colIndex * 3 + colonne
+        Dim tirage As Integer = rowIndex * 3 + colonne
 
         ' 5. APPEL DE LA PROCEDURE PRINCIPALE pour vérifs.
         lastNumSorti = tirage
