@@ -432,20 +432,12 @@ Public Class RouletteRules
             ' throws KeyNotFoundException.
             Dim precedentDansSpot As Boolean = IsNumberInSpot(HistoriqueChronologique(HistoriqueChronologique.Count - 2), chance)
             If dansSpot AndAlso precedentDansSpot Then
-                If ActuelsEcartsSeries(chance) = 0 Then
-                    ActuelsEcartsSeries(chance) = 1
-                Else
-                    ActuelsEcartsSeries(chance) += 1
-                End If
+                ActuelsEcartsSeries(chance) += 1
             Else
                 ActuelsEcartsSeries(chance) = 0
             End If
             If dansSpot AndAlso precedentDansSpot Then
-                If ActuelsEcartsAlternance(chance) = 0 Then
-                    ActuelsEcartsAlternance(chance) = 1
-                Else
-                    ActuelsEcartsAlternance(chance) += 1
-                End If
+                ActuelsEcartsAlternance(chance) += 1
             Else
                 ActuelsEcartsAlternance(chance) = 0
             End If
@@ -488,24 +480,12 @@ Public Class RouletteRules
                 ' example, series 3 becomes 4, and both alternance counters go up by one. A switch
                 ' sets series(chance) to 1 and zeroes the other three counters.
                 If actuelDansSpot = precedentDansSpot Then
-                    If ActuelsEcartsSeries(chance) = 0 Then
-                        ActuelsEcartsSeries(chance) = 1
-                    Else
-                        ActuelsEcartsSeries(chance) += 1
-                    End If
+                    ActuelsEcartsSeries(chance) += 1
                     ActuelsEcartsAlternance(chance) += 1
                     ActuelsEcartsSeries(opposee) = 0
-                    If ActuelsEcartsAlternance(opposee) = 0 Then
-                        ActuelsEcartsAlternance(opposee) = 1
-                    Else
-                        ActuelsEcartsAlternance(opposee) += 1
-                    End If
+                    ActuelsEcartsAlternance(opposee) += 1
                 Else
-                    If ActuelsEcartsSeries(chance) = 0 Then
-                        ActuelsEcartsSeries(chance) = 1
-                    Else
-                        ActuelsEcartsSeries(chance) = 1
-                    End If
+                    ActuelsEcartsSeries(chance) = 1
                     ActuelsEcartsAlternance(chance) = 0
                     ActuelsEcartsSeries(opposee) = 0
                     ActuelsEcartsAlternance(opposee) = 0
