@@ -4,35 +4,35 @@ Namespace App.Versioning
 ''' </summary>
 Module RouletteHelper
     Public Function GetBetsForNumber(ByVal x As Integer) As List(Of String)
-        Dim n As New List(Of String)
+        Dim bets As New List(Of String)
 
         ' Parcourt les événements et garde uniquement ceux contenant x
         For Each spot In spinaltern.RouletteRules.Spots
             ' Keys are returned lower-cased. Membership is tested with Contains(x) on each spot's
             ' values.
-            Dim b = spot.Key.ToLower()
+            Dim spotName = spot.Key.ToLower()
             If spot.Value.Contains(x) Then
-                n.Add(b)
+                bets.Add(spotName)
             End If
         Next
 
         ' Ajoute le chiffre lui-même comme un événement (ex: 0, 1, 2, ..., 36)
-        n.Add(TextResources.StringTable.GetString174() & CStr(x))
+        bets.Add(TextResources.StringTable.GetString174() & CStr(x))
 
         ' The last entry is always GetString174 followed by x. x is not range-checked, so any
         ' integer gets an entry.
-        Return n
+        Return bets
     End Function
 
     Public Function ResolveBetName(ByVal s As String, ByVal x As Integer) As String
-        Dim l = s.ToLower().Trim()
+        Dim label = s.ToLower().Trim()
 
         ' 🔹 Extraction du chiffre (ex: "0" -> 0, "19" -> 19, "13" -> 13)
         Dim stringNumber As String = TextResources.StringTable.GetString105()
         ' The offsets 2 and 7 must match the lengths of these two prefixes. When both prefixes
         ' match, the second one wins.
-        If l.StartsWith(TextResources.StringTable.GetString175()) Then stringNumber = l.Substring(2)
-        If l.StartsWith(TextResources.StringTable.GetString176()) Then stringNumber = l.Substring(7)
+        If label.StartsWith(TextResources.StringTable.GetString175()) Then stringNumber = label.Substring(2)
+        If label.StartsWith(TextResources.StringTable.GetString176()) Then stringNumber = label.Substring(7)
         Dim number As Integer
 
         ' 🔹 Vérifie si le format est correct et extrait le numéro
@@ -41,7 +41,7 @@ Module RouletteHelper
         End If
 
         ' 📌 Règles des mises extérieures
-        Select Case l.ToUpper()
+        Select Case label.ToUpper()
             ' The labels are compared upper-cased, so each Case string must be upper case to
             ' match. Every outside bet returns GetString182 for 0.
             Case TextResources.StringTable.GetString177()
